@@ -306,4 +306,74 @@ namespace CDWriterXPLib
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)]
         public virtual extern void AboutBox();
     }
+
+    /// <summary>
+    /// The control's properties (DispIds 1 to 19) and its events, as the coclass exposes them.
+    /// </summary>
+    public partial class CDWriterXPClass
+    {
+        [System.Runtime.InteropServices.DispId(1)]
+        public virtual extern string LicenseCode { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(2)]
+        public virtual extern bool TestWrite { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(3)]
+        public virtual extern bool CacheDataTrack { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(4)]
+        public virtual extern bool CloseDisc { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(5)]
+        public virtual extern bool CloseSession { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(6)]
+        public virtual extern bool CacheAudioTracks { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(7)]
+        public virtual extern CDWriterXPLib.eWriteType WriteType { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(8)]
+        public virtual extern bool UseFileDates { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(9)]
+        public virtual extern bool Joliet { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(10)]
+        public virtual extern bool UseISOLevel1Filenames { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(11)]
+        public virtual extern string VolumeSystemIdentifier { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(12)]
+        public virtual extern string VolumeIdentifier { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(13)]
+        public virtual extern string VolumeSetIdentifier { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(14)]
+        public virtual extern string VolumePublisherIdentifier { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(15)]
+        public virtual extern string VolumeDataPreparerIdentifier { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(16)]
+        public virtual extern string VolumeApplicationIdentifier { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(17)]
+        public virtual extern string VolumeCopyrightFileIdentifier { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(18)]
+        public virtual extern string VolumeAbstractFileIdentifier { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        [System.Runtime.InteropServices.DispId(19)]
+        public virtual extern string VolumeBiblioFileIdentifier { [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] get; [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)] set; }
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_ReplaceImportedISOFileEventHandler ReplaceImportedISOFile;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_ISOImageResetEventHandler ISOImageReset;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_TrackFileErrorEventHandler TrackFileError;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_EnumISOItemsEventHandler EnumISOItems;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_ISODestPathChangedEventHandler ISODestPathChanged;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_ISOItemRenamedEventHandler ISOItemRenamed;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_ISOItemRemovedEventHandler ISOItemRemoved;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_ISOItemAddedEventHandler ISOItemAdded;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_EnumAudioTrackEventHandler EnumAudioTrack;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_ReadingFileEventHandler ReadingFile;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_CachingTrackStatusEventHandler CachingTrackStatus;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_CachingTrackEventHandler CachingTrack;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_ReadBufferStatusEventHandler ReadBufferStatus;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_ClosingTrackEventHandler ClosingTrack;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_WriteErrorEventHandler WriteError;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_TrackWriteStatusEventHandler TrackWriteStatus;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_TrackWriteStartEventHandler TrackWriteStart;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_CreatingDirectoriesEventHandler CreatingDirectories;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_PreparingToWriteEventHandler PreparingToWrite;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_WritingCompleteEventHandler WritingComplete;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_WritingCancelledEventHandler WritingCancelled;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_EraseCompleteEventHandler EraseComplete;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_ErasingDiscEventHandler ErasingDisc;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_ClosingSessionEventHandler ClosingSession;
+        public virtual extern event CDWriterXPLib._DCDWriterXPEvents_ClosingDiscEventHandler ClosingDisc;
+    }
 }

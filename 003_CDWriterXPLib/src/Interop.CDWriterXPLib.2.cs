@@ -16,6 +16,63 @@ namespace CDWriterXPLib
     [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     public interface _DCDWriterXP {
         
+        [DispId(1)]
+        string LicenseCode { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        
+        [DispId(2)]
+        bool TestWrite { get; set; }
+        
+        [DispId(3)]
+        bool CacheDataTrack { get; set; }
+        
+        [DispId(4)]
+        bool CloseDisc { get; set; }
+        
+        [DispId(5)]
+        bool CloseSession { get; set; }
+        
+        [DispId(6)]
+        bool CacheAudioTracks { get; set; }
+        
+        [DispId(7)]
+        eWriteType WriteType { get; set; }
+        
+        [DispId(8)]
+        bool UseFileDates { get; set; }
+        
+        [DispId(9)]
+        bool Joliet { get; set; }
+        
+        [DispId(10)]
+        bool UseISOLevel1Filenames { get; set; }
+        
+        [DispId(11)]
+        string VolumeSystemIdentifier { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        
+        [DispId(12)]
+        string VolumeIdentifier { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        
+        [DispId(13)]
+        string VolumeSetIdentifier { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        
+        [DispId(14)]
+        string VolumePublisherIdentifier { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        
+        [DispId(15)]
+        string VolumeDataPreparerIdentifier { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        
+        [DispId(16)]
+        string VolumeApplicationIdentifier { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        
+        [DispId(17)]
+        string VolumeCopyrightFileIdentifier { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        
+        [DispId(18)]
+        string VolumeAbstractFileIdentifier { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        
+        [DispId(19)]
+        string VolumeBiblioFileIdentifier { [return: MarshalAs(UnmanagedType.BStr)] get; [param: MarshalAs(UnmanagedType.BStr)] set; }
+        
         /// <summary>
         /// String results are marshaled as BSTRs, as automation requires.
         /// </summary>
@@ -390,5 +447,124 @@ namespace CDWriterXPLib
     
     [ComVisible(false)]
     public delegate void _DCDWriterXPEvents_CreatingDirectoriesEventHandler();
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_ReplaceImportedISOFileEventHandler(string DestPath, string NewSourcePath, string FileName, ref bool ReplaceFile);
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_ISOImageResetEventHandler();
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_TrackFileErrorEventHandler(eTrackFileError FileError, string FileName);
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_EnumISOItemsEventHandler(string ParentDestPath, string ItemDestPath, string ItemName, string SourceFilePath, bool IsDirectory, DateTime FileDate, int FileSize);
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_ISODestPathChangedEventHandler(string OldDestPath, string NewDestPath, bool IsDirectory);
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_ISOItemRenamedEventHandler(string OldDestPath, string NewDestPath, string NewItemName, bool IsDirectory);
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_ISOItemRemovedEventHandler(string DestinationPath, string ItemName, bool IsDirectory);
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_ISOItemAddedEventHandler(string ParentDestPath, string ItemDestPath, string ItemName, string SourceFilePath, bool IsDirectory, DateTime FileDate, int FileSize);
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_EnumAudioTrackEventHandler(string FileName, eAudioFormat TrackFormat, int TotalSizeBlocks, int TotalSizeBytes, short TrackNumber);
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_ReadingFileEventHandler(int FileIndex);
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_ReadBufferStatusEventHandler(short ReadBufferUsed);
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_WriteErrorEventHandler(eWriteError WriteError, eCDError DeviceError);
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_TrackWriteStatusEventHandler(short Track, int BlocksWritten, short DeviceBufferUsed);
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_TrackWriteStartEventHandler(short Track, int BlocksToWrite);
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_PreparingToWriteEventHandler();
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_WritingCompleteEventHandler();
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_WritingCancelledEventHandler();
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_EraseCompleteEventHandler();
+    
+    [ComVisible(false)]
+    public delegate void _DCDWriterXPEvents_ErasingDiscEventHandler();
+    
+    public enum eWriteType { }
+    
+    public enum eSessionStatus { }
+    
+    public enum eDiscType { }
+    
+    public enum eDiscStatus { }
+    
+    public enum eCDRCapabilities { }
+    
+    public enum eCDError { }
+    
+    public enum eTrackFileError { }
+    
+    public enum eAudioFormat { }
+    
+    public enum eWriteError { }
+    
+    /// <summary>
+    /// The coclass interface: the control's methods and its events on one type.
+    /// </summary>
+    [Guid("645C36CC-AD81-4F5C-A68F-1E87A393C801")]
+    [CoClass(typeof(CDWriterXPClass))]
+    [ComImport()]
+    public interface CDWriterXP : _DCDWriterXP, _DCDWriterXPEvents_Event {
+    }
+    
+    /// <summary>
+    /// The control's events as .NET events; _DCDWriterXPEvents_EventProvider connects each
+    /// handler to the connection point of _DCDWriterXPEvents.
+    /// </summary>
+    [ComEventInterface(typeof(_DCDWriterXPEvents), typeof(_DCDWriterXPEvents_EventProvider))]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
+    [ComVisible(false)]
+    public interface _DCDWriterXPEvents_Event {
+        event _DCDWriterXPEvents_ReplaceImportedISOFileEventHandler ReplaceImportedISOFile;
+        event _DCDWriterXPEvents_ISOImageResetEventHandler ISOImageReset;
+        event _DCDWriterXPEvents_TrackFileErrorEventHandler TrackFileError;
+        event _DCDWriterXPEvents_EnumISOItemsEventHandler EnumISOItems;
+        event _DCDWriterXPEvents_ISODestPathChangedEventHandler ISODestPathChanged;
+        event _DCDWriterXPEvents_ISOItemRenamedEventHandler ISOItemRenamed;
+        event _DCDWriterXPEvents_ISOItemRemovedEventHandler ISOItemRemoved;
+        event _DCDWriterXPEvents_ISOItemAddedEventHandler ISOItemAdded;
+        event _DCDWriterXPEvents_EnumAudioTrackEventHandler EnumAudioTrack;
+        event _DCDWriterXPEvents_ReadingFileEventHandler ReadingFile;
+        event _DCDWriterXPEvents_CachingTrackStatusEventHandler CachingTrackStatus;
+        event _DCDWriterXPEvents_CachingTrackEventHandler CachingTrack;
+        event _DCDWriterXPEvents_ReadBufferStatusEventHandler ReadBufferStatus;
+        event _DCDWriterXPEvents_ClosingTrackEventHandler ClosingTrack;
+        event _DCDWriterXPEvents_WriteErrorEventHandler WriteError;
+        event _DCDWriterXPEvents_TrackWriteStatusEventHandler TrackWriteStatus;
+        event _DCDWriterXPEvents_TrackWriteStartEventHandler TrackWriteStart;
+        event _DCDWriterXPEvents_CreatingDirectoriesEventHandler CreatingDirectories;
+        event _DCDWriterXPEvents_PreparingToWriteEventHandler PreparingToWrite;
+        event _DCDWriterXPEvents_WritingCompleteEventHandler WritingComplete;
+        event _DCDWriterXPEvents_WritingCancelledEventHandler WritingCancelled;
+        event _DCDWriterXPEvents_EraseCompleteEventHandler EraseComplete;
+        event _DCDWriterXPEvents_ErasingDiscEventHandler ErasingDisc;
+        event _DCDWriterXPEvents_ClosingSessionEventHandler ClosingSession;
+        event _DCDWriterXPEvents_ClosingDiscEventHandler ClosingDisc;
+    }
 }
 #pragma warning restore 1591

@@ -12,10 +12,32 @@ namespace CDWriterXPLib {
         /// the same as when the object is collected.
         /// </summary>
         public void Dispose() {
-            Finalize();
+            Cleanup();
             // Finalization is suppressed after the explicit cleanup so the runtime does not run
             // the finalizer a second time for this object.
             GC.SuppressFinalize(this);
+        }
+
+        ~_DCDWriterXPEvents_EventProvider() {
+            Cleanup();
+        }
+
+        /// <summary>
+        /// Unadvises every sink helper still connected and drops the connection point, as the
+        /// last remove accessor does.
+        /// </summary>
+        [MethodImpl(MethodImplOptions.Synchronized)]
+        private void Cleanup() {
+            try {
+                if (m_ConnectionPoint == null)
+                    return;
+                foreach (_DCDWriterXPEvents_SinkHelper sinkHelper in m_aEventSinkHelpers)
+                    m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
+                m_ConnectionPoint = null;
+                m_aEventSinkHelpers = null;
+            }
+            catch (Exception) {
+            }
         }
 
         /// <summary>
