@@ -80,7 +80,7 @@ Public Class Form1
         Dim size As Double
         Dim Length, ipoint, i As Short
         Dim fun As String
-        i = filename.LastIndexOf("\")
+        i = filename.LastIndexOf(System.IO.Path.DirectorySeparatorChar)
         ipoint = filename.LastIndexOf(".")
         Length = filename.Length
 
@@ -206,6 +206,16 @@ Public Class Form1
 
 
 
+    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+        Dim 设置 As New 设置数据目录
+        设置.Show()
+    End Sub
+
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+        Dim 网址 As New webURLset
+        网址.Show()
+    End Sub
+
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         Dim ff As New findfile
         ff.Show()
@@ -222,7 +232,7 @@ Public Class Form1
         GroupBox1.Width = Me.Width - 40
     End Sub
 
-    Private Sub 帮助标签_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub 帮助标签_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles 帮助标签.LinkClicked
         Dim 帮助 As New 帮助窗口
         帮助.Show()
         帮助.发布信息("单击左边的文件夹图标：单个文件输入。                     " & Chr(13) & "单击右边的文件夹图标：多个文件输入")
@@ -239,6 +249,7 @@ Public Class Form1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim xml1 As New 分类XML表("c:\aa.xml")
         xml1.写入一条分类(CBfun.Text)
+        xml1.保存()
     End Sub
 
     '读出下一级分类，并写入文件输出表.xml

@@ -38,14 +38,14 @@ Public Class 生成流水号
         mydataset.Tables("流水号表").Rows.Add(strArray)
 
         ' Replaces the whole file, so it holds only this one row.
-        mydataset.WriteXml(根目录 & "\流水号表.xml")
+        mydataset.WriteXml(根目录 & System.IO.Path.DirectorySeparatorChar & "流水号表.xml")
 
     End Sub
 
     Public Function 读取流水号() As Integer
         Dim mydataset As New DataSet("生成流水号")
 
-        mydataset.ReadXml(根目录 & "\流水号表.xml")
+        mydataset.ReadXml(根目录 & System.IO.Path.DirectorySeparatorChar & "流水号表.xml")
 
         ' The number is stored as text in the Name column of the first row; the column lookup
         ' ignores case, and the text is converted to Integer on return.

@@ -105,7 +105,7 @@ Partial Class 设置数据目录
         Me.CDWriterXP1.Enabled = True
         Me.CDWriterXP1.Location = New System.Drawing.Point(432, 0)
         Me.CDWriterXP1.Name = "CDWriterXP1"
-        Me.CDWriterXP1.OcxState = CType(resources.GetObject("CDWriterXP1.OcxState"), System.Windows.Forms.AxHost.State)
+        Me.CDWriterXP1.OcxState = CType(resources.GetObject("CDWriterXP1.OcxState"), AxCDWriterXPLib.AxCDWriterXP.State)
         Me.CDWriterXP1.Size = New System.Drawing.Size(32, 32)
         Me.CDWriterXP1.TabIndex = 17
         '

@@ -40,7 +40,7 @@ Public Class 设置数据目录
                 ' Example: with root C:\网吧刻录资源, the folder C:\网吧刻录资源\电影\动作 becomes
                 ' ">theroot>电影>动作".
                 Dim Str As String = 文件夹.FullName.Replace(资源目录.FullName, ">theroot")
-                Str = Str.Replace("\", ">")
+                Str = Str.Replace(Path.DirectorySeparatorChar, ">")
                 Str = 过滤字符串(Str)
                 分类表.写入一条分类(Str)
             Next
@@ -260,7 +260,7 @@ Public Class 设置数据目录
         Str1 = filename.Replace(根目录.FullName, "")
         Char3 = (txtfilename & TxtType)
         Str1 = Str1.Replace(Char3, "")
-        Txtfun = Str1.Replace("\", ">")
+        Txtfun = Str1.Replace(Path.DirectorySeparatorChar, ">")
         If Txtfun.Substring(0, 1) <> ">" Then
             Txtfun = ">" & Txtfun.TrimEnd(">")
         End If
@@ -334,7 +334,7 @@ Public Class 设置数据目录
             ' updates the object, so the new path is what gets stored. When the target name
             ' already exists, the old name stays.
             If 播放路径文件.Name <> 过滤字符串(播放路径文件.Name) Then
-                Dim str1 As String = 播放路径文件.DirectoryName & "\" & 过滤字符串(播放路径文件.Name)
+                Dim str1 As String = 播放路径文件.DirectoryName & Path.DirectorySeparatorChar & 过滤字符串(播放路径文件.Name)
                 Dim 文件3 As New FileInfo(str1)
                 If 文件3.Exists = False Then
                     播放路径文件.MoveTo(str1)
