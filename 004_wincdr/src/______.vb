@@ -170,6 +170,7 @@ Public Class 设置数据目录
                 Dim temp As FileInfo() = 根目录.GetFiles()
                 Return temp
             Else
+                下级文件组 = 根目录.GetFiles()
                 For Each 下级文件夹 In 根目录.GetDirectories
                     下级文件夹中的文件 = 找出所有文件(下级文件夹)
                     If 下级文件夹中的文件 Is Nothing Then
