@@ -240,7 +240,7 @@ Public Class WebForm1
     End Sub
 
     Private Sub ImageButton6_Click(ByVal sender As System.Object, ByVal e As System.Web.UI.ImageClickEventArgs) Handles ImageButton6.Click
-        Response.Redirect("Ibuy.aspx", False)
+        Response.Redirect("ibuy.aspx", False)
     End Sub
 
     Private Sub BTfindok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTfindok.Click

@@ -28,7 +28,7 @@ Public Class 初始化
         流水号行(1) = 数据库字符串
 
         ds流水号.Tables("初始化表").Rows.Add(流水号行)
-        ds流水号.WriteXml(根目录 & "\init.xml")
+        ds流水号.WriteXml(根目录 & System.IO.Path.DirectorySeparatorChar & "init.xml")
 
 
     End Sub
@@ -37,7 +37,7 @@ Public Class 初始化
     ''' </summary>
     Public Sub 读取初始化()
         Dim ds流水号 As New DataSet("初始化")
-        ds流水号.ReadXml(根目录 & "\init.xml")
+        ds流水号.ReadXml(根目录 & System.IO.Path.DirectorySeparatorChar & "init.xml")
         数据库字符串 = ds流水号.Tables("初始化表").Rows(0).Item("内容")
 
     End Sub

@@ -35,12 +35,12 @@ Public Class 生成流水号
         流水号行(1) = newID
         ' Row holds "0" in ID and the serial in Name; the reader uses Name of row 0 only.
         ds流水号.Tables("流水号表").Rows.Add(流水号行)
-        ds流水号.WriteXml(根目录 & "\流水号表.xml")
+        ds流水号.WriteXml(根目录 & System.IO.Path.DirectorySeparatorChar & "流水号表.xml")
     End Sub
     Public Function 读取流水号() As Integer
 
         Dim ds流水号 As New DataSet("生成流水号")
-        ds流水号.ReadXml(根目录 & "\流水号表.xml")
+        ds流水号.ReadXml(根目录 & System.IO.Path.DirectorySeparatorChar & "流水号表.xml")
         读取流水号 = ds流水号.Tables("流水号表").Rows(0).Item("name")
 
 

@@ -93,7 +93,7 @@ Public Class buybus
             Dim LindexTiShi As Int16 = filename.Length
             Dim fileTypeName As String = filename.Substring(LastindexDian + 1, LindexTiShi - LastindexDian - 1)
             filename = filename.Substring(LastindexPie + 1, LastindexDian - LastindexPie - 1)
-            filepath = 根目录 & "\" & userID & "-" & filename & "." & fileTypeName
+            filepath = 根目录 & System.IO.Path.DirectorySeparatorChar & userID & "-" & filename & "." & fileTypeName
             If Not 位于目录内(filepath, 根目录) Then
                 Response.Redirect("howtoupload.aspx", False)
                 Exit Sub
@@ -193,7 +193,7 @@ Public Class buybus
 
 
     Private Sub ImageButton7_Click(ByVal sender As System.Object, ByVal e As System.Web.UI.ImageClickEventArgs) Handles ImageButton7.Click
-        upload("fileID" & Session("fileID"), 根目录 & "\upload")
+        upload("fileID" & Session("fileID"), 根目录 & System.IO.Path.DirectorySeparatorChar & "upload")
     End Sub
 
     Private Sub DataGrid1_PageIndexChanged(ByVal source As Object, ByVal e As System.Web.UI.WebControls.DataGridPageChangedEventArgs) Handles DataGrid1.PageIndexChanged
