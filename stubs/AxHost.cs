@@ -84,14 +84,9 @@ namespace System.Windows.Forms
         [AttributeUsage(AttributeTargets.Class, Inherited = false)]
         public sealed class ClsidAttribute : Attribute
         {
-            private readonly string val;
-
             public ClsidAttribute(string clsid)
             {
-                val = clsid;
             }
-
-            public string Value { get { return val; } }
         }
 
         public enum ActiveXInvokeKind
