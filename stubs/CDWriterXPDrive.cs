@@ -47,7 +47,7 @@ namespace CDWriterXPLib
         public bool InsertISOItem(string DestinationPath, string SourcePath)
         {
             string path = Resolve(SourcePath);
-            if (path == null || !File.Exists(path))
+            if (path == null)
                 return false;
             isoItems.Add(new KeyValuePair<string, string>(DestinationPath.Replace('\\', '/').TrimStart('/'), path));
             return true;
@@ -87,8 +87,10 @@ namespace CDWriterXPLib
 
         private static string Resolve(string fileName)
         {
-            if (string.IsNullOrEmpty(fileName) || File.Exists(fileName))
-                return File.Exists(fileName) ? fileName : null;
+            if (File.Exists(fileName))
+                return fileName;
+            if (string.IsNullOrEmpty(fileName))
+                return null;
             string full = Path.GetFullPath(fileName);
             string path = Path.GetPathRoot(full);
             foreach (string part in full.Substring(path.Length).Split(Path.DirectorySeparatorChar))
