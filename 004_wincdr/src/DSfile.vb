@@ -23,6 +23,7 @@ Public Class DSfile
             Columns.Add("about", GetType(String))
             Columns.Add("type", GetType(String))
             Columns.Add("fun", GetType(String))
+            PrimaryKey = New DataColumn() {Columns("id")}
         End Sub
 
         Public ReadOnly Property Count() As Integer

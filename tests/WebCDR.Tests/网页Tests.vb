@@ -53,7 +53,8 @@ Public Class 网页Tests
 
     <Fact>
     Public Sub 购物车显示删除检查光盘并上传()
-        站.查询("INSERT INTO [file] VALUES ('B01', '车歌', '/a', 1000, 'null', '.mp3', '>车'), ('B02', '车片', '/b', 2000, 'null', '.avi', '>车')")
+        ' Rowids below the other tests' rows put these two first in the unsorted list that 返回 shows.
+        站.查询("INSERT INTO [file] (rowid, id, filename, filedir, size1, about, type, fun) VALUES (-2, 'B01', '车歌', '/a', 1000, 'null', '.mp3', '>车'), (-1, 'B02', '车片', '/b', 2000, 'null', '.avi', '>车')")
         Dim 访客 As New 浏览器
         访客.打开("mainform.aspx?where=车")
         访客.回发(按钮(访客.页面, "B01"))
@@ -72,7 +73,16 @@ Public Class 网页Tests
         Assert.Matches("^fileID\d+-我的 歌$", 上传编号)
         Dim 上传文件 As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../002_WebCDR/src/upload", 上传编号 & ".mp3")
         Assert.Equal({73, 68, 51}, File.ReadAllBytes(上传文件))
+        访客.上传("ImageButton7", "我的 歌.mp3", {73, 68, 52})
+        Assert.Equal(1, 编号(访客.页面).Count(Function(s) s = 上传编号))
+        Assert.Equal({73, 68, 52}, File.ReadAllBytes(上传文件))
         File.Delete(上传文件)
+
+        访客.回发("ImageButton2")
+        Dim 返回编号 As String() = 编号(访客.页面)
+        Assert.Equal({"B01", "B02"}, 返回编号.Take(2))
+        Assert.Equal(返回编号.Distinct(), 返回编号)
+        访客.打开("buybus.aspx")
 
         访客.上传("ImageButton7", "", {})
         Assert.EndsWith("/howtoupload.aspx", 访客.地址.AbsolutePath)
