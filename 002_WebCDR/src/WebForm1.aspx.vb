@@ -179,7 +179,7 @@ Public Class WebForm1
         DataGrid1.CurrentPageIndex = e.NewPageIndex
         ' Paging goes through the query string, so the next Page_Load rebinds the grid at the new
         ' page. False lets the current request finish instead of ending it.
-        Response.Redirect("mainform.aspx?where=" + where + "&tepy=" + tepy + "&pageindex=" + CStr(e.NewPageIndex), False)
+        Response.Redirect("mainform.aspx?where=" + Server.UrlEncode(where) + "&tepy=" + Server.UrlEncode(tepy) + "&pageindex=" + CStr(e.NewPageIndex), False)
     End Sub
 
     Private Sub DataGrid1_ItemCommand(ByVal source As Object, ByVal e As System.Web.UI.WebControls.DataGridCommandEventArgs) Handles DataGrid1.ItemCommand
@@ -245,7 +245,7 @@ Public Class WebForm1
 
     Private Sub BTfindok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BTfindok.Click
         ' A new search drops tepy and pageindex, so it starts at page 0 in every category.
-        Response.Redirect("mainform.aspx?where=" + TXTfindtext.Text, False)
+        Response.Redirect("mainform.aspx?where=" + Server.UrlEncode(TXTfindtext.Text), False)
     End Sub
 
     Private Sub ImageButton7_Click(ByVal sender As System.Object, ByVal e As System.Web.UI.ImageClickEventArgs) Handles ImageButton7.Click
