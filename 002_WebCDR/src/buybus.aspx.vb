@@ -71,8 +71,11 @@ Public Class buybus
         Dim 生成流水号 As New 生成流水号
         生成流水号.根目录 = 根目录
         If Session("fileID") Is Nothing Then
-            生成流水号.生成新dsXML()
-            Session.Add("fileID", 生成流水号.读取流水号())
+            ' 各会话同时取号时依次进行，每个购物车得到自己的流水号
+            SyncLock GetType(生成流水号)
+                生成流水号.生成新dsXML()
+                Session.Add("fileID", 生成流水号.读取流水号())
+            End SyncLock
         Else
 
             Response.Write(Session("fileID"))
@@ -91,9 +94,11 @@ Public Class buybus
             Dim LastindexPie As Int16 = Math.Max(filename.LastIndexOf("\"), filename.LastIndexOf("/"))
             Dim LastindexDian As Int16 = filename.LastIndexOf(".")
             Dim LindexTiShi As Int16 = filename.Length
-            Dim fileTypeName As String = filename.Substring(LastindexDian + 1, LindexTiShi - LastindexDian - 1)
+            If LastindexDian <= LastindexPie Then LastindexDian = LindexTiShi ' 没有扩展名
+            ' 扩展名带点，与数据库中的类型一致，如 ".mp3"
+            Dim fileTypeName As String = filename.Substring(LastindexDian, LindexTiShi - LastindexDian)
             filename = filename.Substring(LastindexPie + 1, LastindexDian - LastindexPie - 1)
-            filepath = 根目录 & System.IO.Path.DirectorySeparatorChar & userID & "-" & filename & "." & fileTypeName
+            filepath = 根目录 & System.IO.Path.DirectorySeparatorChar & userID & "-" & filename & fileTypeName
             If Not 位于目录内(filepath, 根目录) Then
                 Response.Redirect("howtoupload.aspx", False)
                 Exit Sub
@@ -148,6 +153,9 @@ Public Class buybus
         Dim sl As Double
         Dim j, j1, j2 As Int16
         Dim dsc As DSfile
+        If Session(DSname) Is Nothing Then
+            Return "你的购物车是空的"
+        End If
         If CDornot = "CD光盘" Then
             dsc = Session(DSname)
             For j = 0 To dsc.file.Count - 1
@@ -160,6 +168,8 @@ Public Class buybus
                 Else
                     If dsc.file.Item(j).type.ToLower <> ".mp3" Then
                         Return "其中有些文件不支持CD音乐光盘刻录！！"
+                    ElseIf dsc.file.Count > 16 Then
+                        Return "刻录音乐CD，只能刻16首歌"
                     End If
                 End If
             Next
@@ -169,7 +179,7 @@ Public Class buybus
             For j2 = 0 To dsc.file.Count - 1
                 sl = sl + dsc.file.Item(j2).size1
             Next
-            If CInt(sl) <= 650000000 Then
+            If sl <= 650000000 Then
                 Return "总容量：" & sl.ToString("#,##0,")
             Else
                 Return "超过总容量650M，不能刻录"

@@ -21,9 +21,11 @@ Public Class test
     Private Sub Page_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '在此处放置用于初始化该页的用户代码
         Dim 流水号 As New 生成流水号
-        流水号.生成新dsXML()
         ' Each load advances the serial by one, then prints it.
-        Response.Write(流水号.读取流水号())
+        SyncLock GetType(生成流水号)
+            流水号.生成新dsXML()
+            Response.Write(流水号.读取流水号())
+        End SyncLock
     End Sub
 
 End Class

@@ -21,6 +21,11 @@ Public Class 网页Tests
         Return WebUtility.HtmlDecode(Regex.Match(页面, "<span id=""" & id & """>([^<]*)</span>").Groups(1).Value)
     End Function
 
+    ' The cart's number, which buybus.aspx writes before the page from the second visit on.
+    Private Shared Function 购物车号(ByVal 访客 As 浏览器) As String
+        Return Regex.Match(访客.打开("buybus.aspx"), "</script>(\d+)<").Groups(1).Value
+    End Function
+
     <Fact>
     Public Sub 主页列出查找分类分页并选入购物车()
         For i As Integer = 1 To 12
@@ -89,6 +94,36 @@ Public Class 网页Tests
     End Sub
 
     <Fact>
+    Public Sub 上传的文件名类型和光盘检查()
+        Dim 访客 As New 浏览器
+        访客.打开("buybus.aspx")
+        访客.回发("DropDownList1", "DropDownList1", "数据光盘")
+        Assert.Equal("你的购物车是空的", 标签(访客.页面, "LBnowabout"))
+
+        Dim 上传目录 As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../002_WebCDR/src/upload")
+        Dim 用户 As String = 购物车号(访客)
+        Try
+            访客.上传("ImageButton7", "歌1.mp3", {73, 68, 51})
+            Assert.Equal("歌曲数：1 K", 标签(访客.打开("buybus.aspx"), "LBnowabout"))
+            For i As Integer = 2 To 17
+                访客.上传("ImageButton7", "歌" & i & ".mp3", {73, 68, 51})
+            Next
+            Assert.Equal("刻录音乐CD，只能刻16首歌 K", 标签(访客.打开("buybus.aspx"), "LBnowabout"))
+
+            访客.上传("ImageButton7", "说明", {65})
+            Assert.Equal({65}, File.ReadAllBytes(Path.Combine(上传目录, "fileID" & 用户 & "-说明")))
+            访客.上传("ImageButton7", "页.aspx", Text.Encoding.UTF8.GetBytes("<%@ Page Language=""C#"" %><%= 6 * 7 %>"))
+            Assert.True(File.Exists(Path.Combine(上传目录, "fileID" & 用户 & "-页.aspx")))
+            Dim 拒绝 As WebException = Assert.Throws(Of WebException)(Function() 访客.打开("upload/" & Uri.EscapeDataString("fileID" & 用户 & "-页.aspx")))
+            Assert.Equal(HttpStatusCode.Forbidden, DirectCast(拒绝.Response, HttpWebResponse).StatusCode)
+        Finally
+            For Each 文件 As String In Directory.GetFiles(上传目录, "fileID" & 用户 & "-*")
+                File.Delete(文件)
+            Next
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 登录验证密码()
         Dim 访客 As New 浏览器
         访客.打开("login.aspx")
@@ -115,6 +150,12 @@ Public Class 网页Tests
 
     <Fact>
     Public Sub 流水号页递增()
+        ' Carts opened at once each get their own number.
+        ServicePointManager.DefaultConnectionLimit = 16
+        Dim 访客们 As 浏览器() = Enumerable.Range(0, 16).Select(Function(i) New 浏览器).ToArray()
+        Threading.Tasks.Parallel.ForEach(访客们, New Threading.Tasks.ParallelOptions With {.MaxDegreeOfParallelism = 16}, Sub(v) v.打开("buybus.aspx"))
+        Dim 号 As String() = 访客们.Select(AddressOf 购物车号).ToArray()
+        Assert.Equal(号.Distinct(), 号)
         Dim 访客 As New 浏览器
         Dim 第一 As Integer = CInt(访客.打开("test.aspx").Trim())
         Assert.Equal(第一 + 1, CInt(访客.打开("test.aspx").Trim()))
