@@ -105,6 +105,10 @@ namespace CDWriterXPLib {
             // searched.
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                // With nothing subscribed, or after the last removal, there is no list and nothing
+                // to remove.
+                if (m_aEventSinkHelpers == null)
+                    return;
                 // The count is taken before RemoveAt. Inside the loop, a count of 1 therefore
                 // means the list has just become empty.
                 var count = m_aEventSinkHelpers.Count;
@@ -156,6 +160,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -192,6 +198,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -228,6 +236,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -264,6 +274,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -300,6 +312,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -336,6 +350,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -372,6 +388,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -408,6 +426,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -444,6 +464,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -480,6 +502,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -516,6 +540,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -552,6 +578,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -588,6 +616,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -624,6 +654,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -660,6 +692,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -696,6 +730,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -732,6 +768,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -768,6 +806,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -804,6 +844,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -840,6 +882,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -876,6 +920,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -912,6 +958,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -948,6 +996,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];
@@ -984,6 +1034,8 @@ namespace CDWriterXPLib {
             }
             [MethodImpl(MethodImplOptions.Synchronized)]
             remove {
+                if (m_aEventSinkHelpers == null)
+                    return;
                 var count = m_aEventSinkHelpers.Count;
                 for (var index = 0; index < count; index++) {
                     var curSinkHelper = (_DCDWriterXPEvents_SinkHelper) m_aEventSinkHelpers[index];

@@ -1,4 +1,8 @@
+using System;
+using System.Reflection;
+using System.Runtime.InteropServices;
 using AxCDWriterXPLib;
+using CDWriterXPLib;
 using Xunit;
 
 public class AxCDWriterXPTests
@@ -22,5 +26,20 @@ public class AxCDWriterXPTests
         new AxCDWriterXPEventMulticaster(writer).ReplaceImportedISOFile("\\music", "/tmp/new.mp3", "a.mp3", ref replace);
         Assert.True(replace);
         Assert.Equal("\\music|a.mp3", seen);
+    }
+
+    [Fact]
+    public void RemovingAHandlerBeforeAnyIsAddedChangesNothing()
+    {
+        var provider = (_DCDWriterXPEvents_Event) Activator.CreateInstance(typeof(CDWriterXPClass).Assembly.GetType("CDWriterXPLib._DCDWriterXPEvents_EventProvider"),
+            BindingFlags.Instance | BindingFlags.Public | BindingFlags.NonPublic, null, new object[] { new NoConnectionPoints() }, null);
+        provider.ReplaceImportedISOFile -= delegate { };
+    }
+
+    // A source with no connection points: the provider must not need one to remove nothing.
+    class NoConnectionPoints : UCOMIConnectionPointContainer
+    {
+        public void EnumConnectionPoints(out UCOMIEnumConnectionPoints ppEnum) => throw new NotSupportedException();
+        public void FindConnectionPoint(ref Guid riid, out UCOMIConnectionPoint ppCP) => throw new NotSupportedException();
     }
 }
