@@ -45,6 +45,7 @@ Public Class Form1
         Else
             新流水号 = 1
         End If
+        取得流水号 = 新流水号
     End Function
     Private Sub btfiledir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btfiledir.Click
         Dim I As Short
@@ -84,8 +85,9 @@ Public Class Form1
         ipoint = filename.LastIndexOf(".")
         Length = filename.Length
 
-        ' With no dot (-1) or a leading dot (0), the whole tail after the last "\" is the name.
-        If ipoint > 0 Then
+        ' With no dot after the last "\", or a leading dot in the name, the whole tail after the
+        ' last "\" is the name.
+        If ipoint > i + 1 Then
             ' Example: "C:\a\song.mp3" gives i=4 and ipoint=9, so the name is "song" and the type
             ' is "mp3".
             txtfilename = filename.Substring(i + 1, ipoint - i - 1)
@@ -247,6 +249,11 @@ Public Class Form1
 
     '添加分类到文件中
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        ' A category is a path such as ">theroot>音乐"; text without ">" is none.
+        If CBfun.Text.IndexOf(">") < 0 Then
+            MsgBox("请选择分类")
+            Exit Sub
+        End If
         Dim xml1 As New 分类XML表("c:\aa.xml")
         xml1.写入一条分类(CBfun.Text)
         xml1.保存()

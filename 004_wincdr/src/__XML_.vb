@@ -65,7 +65,8 @@ Public Class 分类XML表
         ' literal.
         dr = ds分类.Tables("分类XML表").Select("父目录='" & Replace(分类串, "'", "''") & "'")
         Dim count As Int16 = dr.Length
-        父目录 = CStr(dr(0)("当前目录"))
+        ' A category with no next level gives an empty table.
+        If count > 0 Then 父目录 = CStr(dr(0)("当前目录"))
         Dim ds As New DataSet
         ds.Tables.Add("下级分类表")
         ds.Tables("下级分类表").Columns.Add("ID")
@@ -85,8 +86,7 @@ Public Class 分类XML表
         Dim 分类 As 分类表 = 分解分类字符串(分类串)
         Dim dr As DataRow()
 
-        ' Only levels 1 to 12 are compared, so paths that differ only in levels 13 to 16 count as
-        ' duplicates.
+        ' All sixteen levels are compared.
         dr = ds分类.Tables("分类XML表").Select("第1级目录 ='" & Replace(分类.第1级目录, "'", "''") & "' " _
             & "and 第2级目录 ='" & Replace(分类.第2级目录, "'", "''") & "' " _
             & "and 第3级目录 ='" & Replace(分类.第3级目录, "'", "''") & "' " _
@@ -98,7 +98,11 @@ Public Class 分类XML表
             & "and  第9级目录 ='" & Replace(分类.第9级目录, "'", "''") & "' " _
             & "and 第10级目录 ='" & Replace(分类.第10级目录, "'", "''") & "' " _
             & "and 第11级目录 ='" & Replace(分类.第11级目录, "'", "''") & "' " _
-            & "and 第12级目录 ='" & Replace(分类.第12级目录, "'", "''") & "' ")
+            & "and 第12级目录 ='" & Replace(分类.第12级目录, "'", "''") & "' " _
+            & "and 第13级目录 ='" & Replace(分类.第13级目录, "'", "''") & "' " _
+            & "and 第14级目录 ='" & Replace(分类.第14级目录, "'", "''") & "' " _
+            & "and 第15级目录 ='" & Replace(分类.第15级目录, "'", "''") & "' " _
+            & "and 第16级目录 ='" & Replace(分类.第16级目录, "'", "''") & "' ")
 
         Dim count As Int16 = dr.Length
         If count = 0 Then
@@ -164,12 +168,12 @@ Public Class 分类XML表
 
         k = 0
         ' The loop starts at index 1, so the first character is taken as the leading separator and
-        ' never stored. A seventeenth '>' pushes k past sz(15).
+        ' never stored. Levels past the sixteenth are not stored.
         For n = 1 To 分类串.Length - 1
             c1 = 分类串.Substring(n, 1)
             If c1 = ">" Then
                 k = k + 1
-            Else
+            ElseIf k <= 15 Then
                 sz(k) = sz(k) & 分类串.Substring(n, 1)
             End If
 

@@ -39,7 +39,9 @@ Public Class 设置数据目录
                 Dim 文件夹 As DirectoryInfo = 文件夹集.Item(index)
                 ' Example: with root C:\网吧刻录资源, the folder C:\网吧刻录资源\电影\动作 becomes
                 ' ">theroot>电影>动作".
-                Dim Str As String = 文件夹.FullName.Replace(资源目录.FullName, ">theroot")
+                ' A root given with its trailing "\" (a drive root such as D:\) keeps the separator
+                ' after ">theroot".
+                Dim Str As String = 文件夹.FullName.Replace(资源目录.FullName.TrimEnd(Path.DirectorySeparatorChar), ">theroot")
                 Str = Str.Replace(Path.DirectorySeparatorChar, ">")
                 Str = 过滤字符串(Str)
                 分类表.写入一条分类(Str)
@@ -262,7 +264,7 @@ Public Class 设置数据目录
         Char3 = (txtfilename & TxtType)
         Str1 = Str1.Replace(Char3, "")
         Txtfun = Str1.Replace(Path.DirectorySeparatorChar, ">")
-        If Txtfun.Substring(0, 1) <> ">" Then
+        If Not Txtfun.StartsWith(">") Then
             Txtfun = ">" & Txtfun.TrimEnd(">")
         End If
         Txtfun = Txtfun.TrimEnd(">")
@@ -307,6 +309,8 @@ Public Class 设置数据目录
         Label1.Text = "正在更新数据库,可能时间比较长"
         Me.Refresh()
         Dim 文件集 As FileInfo() = 找出所有文件(资源目录)
+        ' No file anywhere below the folder: its rows are only cleared.
+        If 文件集 Is Nothing Then 文件集 = New FileInfo() {}
         Dim 播放路径文件 As New FileInfo("wincdr.exe")
         Dim 文件号 As Integer
         DSfile1.Clear()
@@ -318,8 +322,11 @@ Public Class 设置数据目录
         ' OLE DB binds "?" by position, so the "@id" name is never matched.
         command1.Parameters.AddWithValue("@id", 目录代号 & "%")
         command1.Connection.Open()
-        command1.ExecuteNonQuery()
-        excute.OleDbConnection1.Close()
+        Try
+            command1.ExecuteNonQuery()
+        Finally
+            excute.OleDbConnection1.Close()
+        End Try
 
         Label1.Text = "正在更新数据库，可能时间比较长........"
         Me.Refresh()

@@ -48,6 +48,8 @@ Public Class Form1Tests
         Assert.Equal("txt", f.TxtType.Text)
         Assert.Equal("null", f.txtabout.Text)
         Assert.Equal(">theroot>软件", f.DSfile1.file(0).fun)
+        选择文件(Sub() f.btfiledir.PerformClick(), 写文件("版本1.0/说明书", 67))
+        Assert.Equal("说明书|null", f.txtfilename.Text & "|" & f.TxtType.Text)
         f.Bt清空.PerformClick()
         Assert.Equal(0, f.DSfile1.file.Count)
         f.Close()
@@ -64,12 +66,20 @@ Public Class Form1Tests
         Dim 分类表 As New DataSet
         分类表.ReadXml("c:\aa.xml")
         Assert.Equal(3, 分类表.Tables(0).Rows.Count)
+        f.CBfun.Text = "音乐"
+        Assert.Equal("请选择分类", 消息框文字(Sub() f.Button1.PerformClick()))
+        Assert.Equal(3, New 分类XML表("c:\aa.xml").ds分类.Tables(0).Rows.Count)
 
         f.CBfun.Text = ">theroot>音乐"
         f.Button2.PerformClick()
         Dim 输出表 As New DataSet
         输出表.ReadXml("c:\输出表.xml")
         Assert.Equal(New String() {"流行", "古典"}, 输出表.Tables("下级分类表").Rows.Cast(Of DataRow).Select(Function(r) CStr(r("下一级分类"))).ToArray())
+        f.CBfun.Text = ">theroot>音乐>流行"
+        f.Button2.PerformClick()
+        输出表 = New DataSet
+        输出表.ReadXml("c:\输出表.xml")
+        Assert.Equal(0, 输出表.Tables.Cast(Of DataTable).Sum(Function(t) t.Rows.Count))
         f.Close()
     End Sub
 

@@ -28,6 +28,20 @@ Public Class 窗口Tests
         Assert.Equal(New String() {">theroot>电影|动作", ">theroot|电影", ">theroot|音乐"},
                      分类表.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("父目录") & "|" & r("当前目录")).OrderBy(Function(s) s, StringComparer.Ordinal).ToArray())
 
+        ' A folder given with its trailing separator, holding a file directly; then one with no file at all.
+        写文件("资源2/c.mp3", MP3)
+        写文件("资源2/戏曲/京剧/d.avi", 1)
+        Directory.CreateDirectory("资源3/空")
+        设置.TextBoxB.Text = Path.Combine(目录, "资源2") & Path.DirectorySeparatorChar
+        设置.BT保存B.PerformClick()
+        Assert.Equal("c||完成", 查询("SELECT filename, fun FROM [file] WHERE id LIKE 'B%' AND filename = 'c'") & "|" & 设置.Label1.Text)
+        分类表 = New DataSet
+        分类表.ReadXml("c:\分类表.xml")
+        Assert.Equal(1, 分类表.Tables(0).Select("父目录 = '>theroot>戏曲' AND 当前目录 = '京剧'").Length)
+        设置.TextBoxB.Text = Path.Combine(目录, "资源3")
+        设置.BT保存B.PerformClick()
+        Assert.Equal("|完成", 查询("SELECT filename FROM [file] WHERE id LIKE 'B%'") & "|" & 设置.Label1.Text)
+
         设置.TextBoxB.Text = "/b"
         设置.TextBoxCC.Text = "http://127.0.0.1/c"
         设置.Close()
