@@ -119,9 +119,8 @@ Public Class WebForm1
         ' The trailing comma in the format divides by 1000, so 1,234,567 prints as "1,235K".
         LBTsizecount.Text = size.ToString("#,##0,") + "K"
         Dim str As String = ">theroot"
-        Dim ds As New DataSet
         Dim funroot As New 分类XML表("c:\分类表.xml")
-        ds = funroot.读出下一级分类表(str)
+        Dim ds As DataSet = funroot.读出下一级分类表(str)
         ' With no category table, only the links are skipped; the grid and cart size are already
         ' set.
         If ds Is Nothing Then
@@ -158,10 +157,9 @@ Public Class WebForm1
     End Sub
     Private Sub findfile(ByVal filename As String, ByVal tepy As String, ByVal pageindex As Int16)
         Session.Remove("dsfile")
-        Dim mystr As String = 数据库字符串
         ' OLE DB parameters are positional, so the two Adds below must stay in the same order as
         ' the ? placeholders. Rows with size1 of 0 or less are never listed.
-        Dim adapter As New System.Data.OleDb.OleDbDataAdapter("SELECT * FROM [file]  WHERE (filename LIKE ?) AND  (fun LIKE ?) AND (size1 > 0)", mystr)
+        Dim adapter As New System.Data.OleDb.OleDbDataAdapter("SELECT * FROM [file]  WHERE (filename LIKE ?) AND  (fun LIKE ?) AND (size1 > 0)", 数据库字符串)
         ' A missing where or tepy value gives the pattern "%%", which matches any non-null value.
         adapter.SelectCommand.Parameters.Add(New System.Data.OleDb.OleDbParameter("filename", "%" & filename & "%"))
         adapter.SelectCommand.Parameters.Add(New System.Data.OleDb.OleDbParameter("fun", "%" & tepy & "%"))
@@ -208,7 +206,7 @@ Public Class WebForm1
     End Function
 
     Private Sub 添加到购物车(ByVal mainkey As String, ByVal name As String)   '把主键为mainkey的文件添加到购物车
-        Dim mydsfile As DSfile = New DSfile
+        Dim mydsfile As DSfile
         Dim rpFilter As String = "id = '" + mainkey + "'"
         Dim mydataset As DSfile = CType(Session("dsfile"), DSfile)  '重写一个实例ds为session（“dsfile”）
         mydsfile = CType(Session("rennenia"), DSfile)    '重写一个实例mydsfile为购物车session
@@ -217,14 +215,14 @@ Public Class WebForm1
         Dim row As DSfile.fileRow = CType(mydataset.file.Select(rpFilter)(0), DSfile.fileRow) '重新定义一个  MYDSFILE.FILE 行类 row 并从DATASET中筛选出所需行
         If mydsfile Is Nothing Then   '如果session中还没有购物车
             mydsfile = New DSfile   '定义一个新的 MYDSFILE 结构，实例化
-            mydsfile.file.AddfileRow(row.id.ToString, row.filename.ToString, row.filedir.ToString, CDbl(row.size1.ToString), row.about.ToString, row.type.ToString, row.fun.ToString)
+            mydsfile.file.AddfileRow(row.id, row.filename, row.filedir, row.size1, row.about, row.type, row.fun)
             '增加一行到购物车中，采用DATASET筛选的值
             Session.Add("rennenia", mydsfile)  '把mydsfile存入购物车session
         End If
         ' For a brand-new cart the row was just added above, so this finds it and skips a second
         ' copy. An id already in the cart is never added twice.
         If mydsfile.file.Select(rpFilter).Length = 0 And Not mydsfile Is Nothing Then '如果 mydsfile 中没有rpfilter（id）（id 为主键最好） 且 mydsfile不是空值
-            mydsfile.file.AddfileRow(row.id.ToString, row.filename.ToString, row.filedir.ToString, CDbl(row.size1.ToString), row.about.ToString, row.type.ToString, row.fun.ToString)
+            mydsfile.file.AddfileRow(row.id, row.filename, row.filedir, row.size1, row.about, row.type, row.fun)
             Response.Write(mydsfile.file(0).fun.ToString & "ok2")
             Session.Add("rennenia", mydsfile)
 

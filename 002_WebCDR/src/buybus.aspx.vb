@@ -151,7 +151,7 @@ Public Class buybus
 
     Private Function sizeCount(ByVal DSname As String, ByVal CDornot As String) As String
         Dim sl As Double
-        Dim j, j1, j2 As Int16
+        Dim j, j2 As Int16
         Dim dsc As DSfile
         If Session(DSname) Is Nothing Then
             Return "你的购物车是空的"

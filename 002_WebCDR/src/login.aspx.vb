@@ -176,9 +176,7 @@ Public Class login
 
     Private Sub imgOK_Click(ByVal sender As System.Object, ByVal e As System.Web.UI.ImageClickEventArgs) Handles imgOK.Click
         '验证用户是否存在
-        Dim vail As Boolean
-        vail = True
-        If 用户验证(txtuser.Text, txtPWS.Text) = vail Then
+        If 用户验证(txtuser.Text, txtPWS.Text) Then
             Session.Add("user", txtuser.Text)
             Response.Redirect("buybus.aspx", False)
 

@@ -163,33 +163,33 @@ Public Class 分类XML表
         Dim 第几个目录 As Int16
         Dim idx As Int16
         Dim 分类 As 分类表
-        Dim tmp_mh As String
+        Dim 字符 As String
         Dim 分类目录() As String
         Dim tmp_parent As String
         Dim tmp_current As String
-        Dim 家 As Int16
+        Dim 最后分隔符位置 As Int16
 
         分类目录 = New String() {"", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}
         第几个目录 = 0
         For idx = 1 To 分类串.Length - 1
-            tmp_mh = 分类串.Substring(idx, 1)
-            If tmp_mh = ">" Then
+            字符 = 分类串.Substring(idx, 1)
+            If 字符 = ">" Then
                 第几个目录 += 1
             Else
                 分类目录(第几个目录) = 分类目录(第几个目录) & 分类串.Substring(idx, 1)
             End If
         Next
-        家 = 分类串.LastIndexOf(">")
+        最后分隔符位置 = 分类串.LastIndexOf(">")
 
         With 分类
             ' A string with no ">" gives index -1 here and throws.
-            tmp_parent = 分类串.Substring(0, 家)
+            tmp_parent = 分类串.Substring(0, 最后分隔符位置)
 
             Dim 长 As Int16
             长 = 分类串.Length
             ' Always true; a trailing ">" yields an empty current name.
-            If 长 - 家 > 0 Then
-                tmp_current = 分类串.Substring(家 + 1, 长 - 家 - 1)
+            If 长 - 最后分隔符位置 > 0 Then
+                tmp_current = 分类串.Substring(最后分隔符位置 + 1, 长 - 最后分隔符位置 - 1)
             End If
 
 

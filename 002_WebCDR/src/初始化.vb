@@ -15,20 +15,20 @@ Public Class 初始化
     ''' Overwrites init.xml with one row: 项目 "数据库字符串", 内容 the current setting.
     ''' </summary>
     Sub 更新初始化()
-        Dim ds流水号 As New DataSet("初始化")
-        Dim 流水号行 As String()
-        Dim 流水号表 As New DataTable("初始化表")
-        流水号表.Columns.Add("项目", Type.GetType("System.String"))
-        流水号表.Columns.Add("内容", Type.GetType("System.String"))
+        Dim ds初始化 As New DataSet("初始化")
+        Dim 初始化行 As String()
+        Dim 初始化表 As New DataTable("初始化表")
+        初始化表.Columns.Add("项目", Type.GetType("System.String"))
+        初始化表.Columns.Add("内容", Type.GetType("System.String"))
 
-        ds流水号.Tables.Add(流水号表)
-        流水号行 = New String(1) {}
+        ds初始化.Tables.Add(初始化表)
+        初始化行 = New String(1) {}
 
-        流水号行(0) = "数据库字符串"
-        流水号行(1) = 数据库字符串
+        初始化行(0) = "数据库字符串"
+        初始化行(1) = 数据库字符串
 
-        ds流水号.Tables("初始化表").Rows.Add(流水号行)
-        ds流水号.WriteXml(根目录 & System.IO.Path.DirectorySeparatorChar & "init.xml")
+        ds初始化.Tables("初始化表").Rows.Add(初始化行)
+        ds初始化.WriteXml(根目录 & System.IO.Path.DirectorySeparatorChar & "init.xml")
 
 
     End Sub
@@ -36,9 +36,9 @@ Public Class 初始化
     ''' 根目录 must be set first; only 内容 of row 0 is read.
     ''' </summary>
     Public Sub 读取初始化()
-        Dim ds流水号 As New DataSet("初始化")
-        ds流水号.ReadXml(根目录 & System.IO.Path.DirectorySeparatorChar & "init.xml")
-        数据库字符串 = ds流水号.Tables("初始化表").Rows(0).Item("内容")
+        Dim ds初始化 As New DataSet("初始化")
+        ds初始化.ReadXml(根目录 & System.IO.Path.DirectorySeparatorChar & "init.xml")
+        数据库字符串 = ds初始化.Tables("初始化表").Rows(0).Item("内容")
 
     End Sub
 

@@ -78,7 +78,6 @@ Public Class Form1
 
     Public Sub openfile(ByVal filename As String, ByRef txtfilename As String, ByRef txtfiledir As String, ByRef TxtType As String, ByRef txtsize As String, ByRef txtabout As String)
         Dim 新流水号 As Long '流水号
-        Dim size As Double
         Dim Length, ipoint, i As Short
         Dim fun As String
         i = filename.LastIndexOf(System.IO.Path.DirectorySeparatorChar)
@@ -106,7 +105,7 @@ Public Class Form1
         txtabout = ""
         ' Only MP3 files the writer rejects get the warning. Other types pass whatever the writer
         ' says, and Or is not short-circuit, so InsertAudioTrack is still called for every file.
-        If CDWriterXP1.InsertAudioTrack(txtfiledir.ToLower(), (1)) = True Or TxtType.ToLower <> "mp3" Then
+        If CDWriterXP1.InsertAudioTrack(txtfiledir.ToLower(), 1) = True Or TxtType.ToLower <> "mp3" Then
 
         Else
             txtabout = "此文件不支持CD音乐光盘刻录！！"
@@ -123,7 +122,6 @@ Public Class Form1
         If txtfiledir = "" Then
             txtfiledir = "null"
         End If
-        size = txtsize
 
         If txtabout = "" Then
             txtabout = "null"
@@ -153,7 +151,7 @@ Public Class Form1
         ReDim txtabout(filename.Length - 1)
         Dim I As Short
         For I = 0 To filename.Length - 1
-            openfile((filename(I)), txtfilename(I), txtfiledir(I), TxtType(I), txtsize(I), txtabout(I))
+            openfile(filename(I), txtfilename(I), txtfiledir(I), TxtType(I), txtsize(I), txtabout(I))
         Next
     End Sub
 

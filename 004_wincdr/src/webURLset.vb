@@ -22,8 +22,8 @@ Public Class webURLset
         OleDbweblink = maindata.OleDbseturl
         ' Only the first row of the filled table is used. An empty table makes ds.b(0) throw.
         OleDbweblink.Fill(ds.b)
-        Me.TextYourIP.Text = CStr(ds.b(0).IP())
-        Me.Textwebfile.Text = CStr(ds.b(0).webfile())
+        Me.TextYourIP.Text = ds.b(0).IP
+        Me.Textwebfile.Text = ds.b(0).webfile
         Me.Lbweblink.Text = ds.b(0).URL
     End Sub
 

@@ -21,8 +21,8 @@ Public Class 分类XML表
     ''' </summary>
     Private Function 检测分类表是否存在(ByVal 所在路径 As String) As Boolean
         路径 = 所在路径
-        Dim 运行否 As New System.IO.FileInfo(所在路径)
-        Return 运行否.Exists
+        Dim 分类表文件 As New System.IO.FileInfo(所在路径)
+        Return 分类表文件.Exists
 
     End Function
     ''' <summary>

@@ -41,10 +41,10 @@ Public Class 设置数据目录
                 ' ">theroot>电影>动作".
                 ' A root given with its trailing "\" (a drive root such as D:\) keeps the separator
                 ' after ">theroot".
-                Dim Str As String = 文件夹.FullName.Replace(资源目录.FullName.TrimEnd(Path.DirectorySeparatorChar), ">theroot")
-                Str = Str.Replace(Path.DirectorySeparatorChar, ">")
-                Str = 过滤字符串(Str)
-                分类表.写入一条分类(Str)
+                Dim 分类串 As String = 文件夹.FullName.Replace(资源目录.FullName.TrimEnd(Path.DirectorySeparatorChar), ">theroot")
+                分类串 = 分类串.Replace(Path.DirectorySeparatorChar, ">")
+                分类串 = 过滤字符串(分类串)
+                分类表.写入一条分类(分类串)
             Next
             分类表.保存()
             Dim 根目录下的文件夹 As DirectoryInfo() = 资源目录.GetDirectories()
@@ -169,8 +169,7 @@ Public Class 设置数据目录
             End If
         Else
             If 根目录.GetDirectories.Length = 0 Then
-                Dim temp As FileInfo() = 根目录.GetFiles()
-                Return temp
+                Return 根目录.GetFiles()
             Else
                 下级文件组 = 根目录.GetFiles()
                 For Each 下级文件夹 In 根目录.GetDirectories
@@ -233,22 +232,14 @@ Public Class 设置数据目录
     ''' root gives "".
     ''' </summary>
     Private Sub 取得文件属性(ByVal 根目录 As DirectoryInfo, ByVal filename As String, ByRef txtfilename As String, ByRef txtfiledir As String, ByRef TxtType As String, ByRef Txtfun As String, ByRef txtsize As String, ByRef txtabout As String)
-        Dim 最后一个斜杠位置 As Short
-        Dim 最后一个点位置 As Short
-        Dim 文件名长度 As Short
-        Dim 文件 As FileInfo
-        最后一个斜杠位置 = filename.LastIndexOf("\")
-        最后一个点位置 = filename.LastIndexOf(".")
-        文件名长度 = filename.Length
-        文件 = New FileInfo(filename)
+        Dim 文件 As New FileInfo(filename)
         txtfilename = 文件.Name
         TxtType = 文件.Extension
         If TxtType <> "" Then
             txtfilename = txtfilename.Replace(TxtType, "")
         End If
         txtfiledir = filename
-        Dim txtsizecls As New FileInfo(filename)
-        txtsize = txtsizecls.Length
+        txtsize = 文件.Length
         CDWriterXP1.ClearAudioTracks()
         txtabout = ""
         ' Only .mp3 files get this note. Other types the control rejects keep an empty note, which
@@ -258,11 +249,8 @@ Public Class 设置数据目录
         End If
 
         Dim Str1 As String
-        Dim char1 As Char() = 根目录.FullName
-        Dim Char3 As Char()
         Str1 = filename.Replace(根目录.FullName, "")
-        Char3 = (txtfilename & TxtType)
-        Str1 = Str1.Replace(Char3, "")
+        Str1 = Str1.Replace(txtfilename & TxtType, "")
         Txtfun = Str1.Replace(Path.DirectorySeparatorChar, ">")
         If Not Txtfun.StartsWith(">") Then
             Txtfun = ">" & Txtfun.TrimEnd(">")
@@ -277,8 +265,6 @@ Public Class 设置数据目录
         If txtfiledir = "" Then
             txtfiledir = "null"
         End If
-        Dim txtsize123 As Double = CDbl(txtsize)
-
         ' txtabout and TxtType are ByRef, so the "null" text reaches the database row.
         If txtabout = "" Then
             txtabout = "null"
@@ -302,7 +288,6 @@ Public Class 设置数据目录
     '数据库目录 分类表路径 资源目录路径 播放路径
     Private Sub 更新数据库(ByVal 目录代号 As String, ByVal 分类表路径 As String, ByVal 资源目录路径 As String, ByVal 播放路径 As String)
         Dim 资源目录 As New DirectoryInfo(资源目录路径)
-        Dim index As Integer
         Label1.Text = "正在更新分类表"
         Me.Refresh()
         更新所有分类表(分类表路径)
@@ -311,7 +296,7 @@ Public Class 设置数据目录
         Dim 文件集 As FileInfo() = 找出所有文件(资源目录)
         ' No file anywhere below the folder: its rows are only cleared.
         If 文件集 Is Nothing Then 文件集 = New FileInfo() {}
-        Dim 播放路径文件 As New FileInfo("wincdr.exe")
+        Dim 播放路径文件 As FileInfo
         Dim 文件号 As Integer
         DSfile1.Clear()
         Dim excute As New Form1
@@ -342,10 +327,10 @@ Public Class 设置数据目录
             ' updates the object, so the new path is what gets stored. When the target name
             ' already exists, the old name stays.
             If 播放路径文件.Name <> 过滤字符串(播放路径文件.Name) Then
-                Dim str1 As String = 播放路径文件.DirectoryName & Path.DirectorySeparatorChar & 过滤字符串(播放路径文件.Name)
-                Dim 文件3 As New FileInfo(str1)
-                If 文件3.Exists = False Then
-                    播放路径文件.MoveTo(str1)
+                Dim 过滤后路径 As String = 播放路径文件.DirectoryName & Path.DirectorySeparatorChar & 过滤字符串(播放路径文件.Name)
+                Dim 过滤后文件 As New FileInfo(过滤后路径)
+                If 过滤后文件.Exists = False Then
+                    播放路径文件.MoveTo(过滤后路径)
                 End If
             End If
             取得文件属性(资源目录, 播放路径文件.FullName, txtfilename, txtfiledir, TxtType, Txtfun, txtsize, txtabout)
@@ -406,12 +391,12 @@ Public Class 设置数据目录
     ''' box receives the path.
     ''' </summary>
     Private Sub 选择文件夹对话框_路径选择完成(ByVal 路径 As String) Handles 选择文件夹对话框.路径选择完成
-        Dim select_case As String = 选择文件夹对话框.调用对象号
-        If select_case = "A" Then
+        Dim 调用对象号 As String = 选择文件夹对话框.调用对象号
+        If 调用对象号 = "A" Then
             TextBoxA.Text = 路径
-        ElseIf select_case = "B" Then
+        ElseIf 调用对象号 = "B" Then
             TextBoxB.Text = 路径
-        ElseIf select_case = "C" Then
+        ElseIf 调用对象号 = "C" Then
             TextBoxC.Text = 路径
         End If
     End Sub
