@@ -6,7 +6,7 @@ namespace CDWriterXPLib {
     using System.Runtime.Versioning;
 
     // Manages the connection point with the source object and one sink helper per subscribed handler.
-    internal sealed partial class _DCDWriterXPEvents_EventProvider : _DCDWriterXPEvents_Event, IDisposable {
+    internal sealed class _DCDWriterXPEvents_EventProvider : _DCDWriterXPEvents_Event, IDisposable {
         /// <summary>
         /// Dispose and the finalizer share one cleanup path, so releasing the sinks here behaves
         /// the same as when the object is collected.
